@@ -47,7 +47,7 @@ Public Class TermMain
                          "DATA TorB =0")
             'ファイルを閉じる
             fw.Close()
-            MessageBox.Show("「BGARTC.DAT」が有りませんでしたので新たに暫定データを作成しました。" & vbCrLf &
+            MessageBox.Show("「PrinoVel.DAT」が有りませんでしたので新たに暫定データを作成しました。" & vbCrLf &
                             "一旦プログラムを終了させます。" & vbCrLf & vbCrLf &
                             "（コムポート＝３）としています。再起動後、環境設定を修正して使用してください。")
             End
@@ -110,7 +110,7 @@ Public Class TermMain
         ' control box, so this button is the way to quit.
         If SerialPort1.IsOpen Then
             SerialPort1.Close()
-            Me.But_OnOff.Text = "接断中"
+            Me.But_OnOff.Text = "切断中"
             Me.But_OnOff.BackColor = Color.Crimson
         End If
 
@@ -126,7 +126,7 @@ Public Class TermMain
         ' port.
         If SerialPort1.IsOpen Then
             SerialPort1.Close()
-            Me.But_OnOff.Text = "接断中"
+            Me.But_OnOff.Text = "切断中"
             Me.But_OnOff.BackColor = Color.Crimson
         End If
     End Sub
@@ -244,7 +244,7 @@ Public Class TermMain
 
         If SerialPort1.IsOpen = False Then
             SerialPort1.Close()
-            Me.But_OnOff.Text = "接断中"
+            Me.But_OnOff.Text = "切断中"
         End If
 
         '指定したパス・ファイル名でファイル作成

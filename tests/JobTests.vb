@@ -178,6 +178,7 @@ Public Class JobTests
         Using form As TermMain = Connect()
             Assert.Equal("終了しますか？", Answer(AddressOf form.But_End.PerformClick, DialogResult.No))
             Assert.False(form.SerialPort1.IsOpen)
+            Assert.Equal("切断中", form.But_OnOff.Text)
             Assert.Equal(Color.Crimson, form.But_OnOff.BackColor)
             Assert.False(form.IsDisposed)
             Answer(AddressOf form.But_End.PerformClick, DialogResult.Yes)
@@ -190,7 +191,10 @@ Public Class JobTests
         Using form As TermMain = Connect()
             form.Check_ASCorHEX.Checked = True
             Assert.False(form.SerialPort1.IsOpen)
+            Assert.Equal("切断中", form.But_OnOff.Text)
             Assert.Equal(Color.Crimson, form.But_OnOff.BackColor)
+            form.But_OnOff.PerformClick()
+            Assert.True(form.SerialPort1.IsOpen)
         End Using
     End Sub
 
