@@ -8,6 +8,7 @@
 Friend Module Harness
     Friend ReadOnly DatPath As String = IO.Path.Combine(Application.StartupPath, "PrinoVel.DAT")
     Friend Const Defaults As String = "COMPORT = 5" & vbCrLf & "BAUDOT ETC = 9600,N,8,1" & vbCrLf & "DATA TorB =0"
+    Friend Const HexMode As String = Defaults & vbCrLf & "DATA TorB = 1"
 
     Function Start(Optional settings As String = Defaults) As TermMain
         IO.File.WriteAllText(DatPath, settings, Text.Encoding.GetEncoding("Shift-JIS"))
@@ -18,12 +19,21 @@ Friend Module Harness
     End Function
 
     ''' <summary>Starts the form and presses 切断中, which connects to the device on COM5.</summary>
-    Function Connect() As TermMain
-        Dim form As TermMain = Start()
+    Function Connect(Optional settings As String = Defaults) As TermMain
+        Dim form As TermMain = Start(settings)
         form.But_OnOff.PerformClick()
         Assert.True(form.SerialPort1.IsOpen)
         Return form
     End Function
+
+    ''' <summary>Checks Com Port, Baud Rate, ASCII/HEX, 改行表示 and ＭＡＸ表示数.</summary>
+    Sub AssertSettings(form As TermMain, port As String, rate As String, hex As Boolean, newline As Boolean, max As String)
+        Assert.Equal(port, form.Text_ComPort.Text)
+        Assert.Equal(rate, form.Text_BaudRate.Text)
+        Assert.Equal(hex, form.Check_ASCorHEX.Checked)
+        Assert.Equal(newline, form.Check_Newline.Checked)
+        Assert.Equal(max, form.Text_MAX.Text)
+    End Sub
 
     ''' <summary>Pumps the form's messages until the condition holds, for five seconds at most.</summary>
     Function WaitFor(condition As Func(Of Boolean)) As Boolean

@@ -25,16 +25,13 @@ Public Class JobTests
                                 Return program.WaitForExit(500)
                             End Function))
         Assert.Equal(0, program.ExitCode)
+        IO.Directory.Delete(folder, True)
     End Sub
 
     <Fact>
     Sub LaterStartReadsSettings()
         Using form As TermMain = Start("COMPORT = 7" & vbCrLf & "BAUDOT ETC = 19200,N,8,1" & vbCrLf & "DATA TorB = 1" & vbCrLf & "DATA Binary = 1" & vbCrLf & "DATA Max = 300")
-            Assert.Equal("7", form.Text_ComPort.Text)
-            Assert.Equal("19200,N,8,1", form.Text_BaudRate.Text)
-            Assert.True(form.Check_ASCorHEX.Checked)
-            Assert.True(form.Check_Newline.Checked)
-            Assert.Equal("300", form.Text_MAX.Text)
+            AssertSettings(form, "7", "19200,N,8,1", True, True, "300")
         End Using
     End Sub
 
@@ -61,11 +58,7 @@ Public Class JobTests
         Assert.Equal({"COMPORT = 8", "BAUDOT ETC = 4800,N,8,1", "DATA TorB = 1", "DATA Binary = 1", "DATA Max = 200"}, IO.File.ReadAllLines(DatPath))
         Using form As New TermMain()
             form.Show()
-            Assert.Equal("8", form.Text_ComPort.Text)
-            Assert.Equal("4800,N,8,1", form.Text_BaudRate.Text)
-            Assert.True(form.Check_ASCorHEX.Checked)
-            Assert.True(form.Check_Newline.Checked)
-            Assert.Equal("200", form.Text_MAX.Text)
+            AssertSettings(form, "8", "4800,N,8,1", True, True, "200")
         End Using
     End Sub
 
@@ -105,9 +98,7 @@ Public Class JobTests
 
     <Fact>
     Sub SendHex()
-        Using form As TermMain = Start()
-            form.Check_ASCorHEX.Checked = True
-            form.But_OnOff.PerformClick()
+        Using form As TermMain = Connect(HexMode)
             form.Text_Tx.Text = "FE,FE,6A"
             form.But_DtUp.PerformClick()
             Assert.Equal(New Byte() {&HFE, &HFE, &H6A}, device.Received())
@@ -128,9 +119,7 @@ Public Class JobTests
 
     <Fact>
     Sub ReceiveHexNewestFirst()
-        Using form As TermMain = Start()
-            form.Check_ASCorHEX.Checked = True
-            form.But_OnOff.PerformClick()
+        Using form As TermMain = Connect(HexMode)
             device.Send(&HFE, &HFE, &H6A)
             Assert.True(WaitFor(Function() form.Text_Rx.Text = "6AFEFE"))
             form.Check_Newline.Checked = True

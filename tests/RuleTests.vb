@@ -10,11 +10,7 @@ Public Class RuleTests
     <Fact>
     Sub SettingsKeysIgnoreCaseAndFallBackToDefaults()
         Using form As TermMain = Start("comport = 4" & vbCrLf & "BAUDOT ETC = 0" & vbCrLf & "DATA TorB = 0")
-            Assert.Equal("4", form.Text_ComPort.Text)
-            Assert.Equal("9600,N,8,1", form.Text_BaudRate.Text)
-            Assert.False(form.Check_ASCorHEX.Checked)
-            Assert.False(form.Check_Newline.Checked)
-            Assert.Equal("1000", form.Text_MAX.Text)
+            AssertSettings(form, "4", "9600,N,8,1", False, False, "1000")
         End Using
     End Sub
 
@@ -56,9 +52,7 @@ Public Class RuleTests
 
     <Fact>
     Sub HexEntryNotHexOrOverFFGoesOutAsZero()
-        Using form As TermMain = Start()
-            form.Check_ASCorHEX.Checked = True
-            form.But_OnOff.PerformClick()
+        Using form As TermMain = Connect(HexMode)
             form.Text_Tx.Text = "FE,ZZ,1FF,6A"
             form.But_DtUp.PerformClick()
             Assert.Equal(New Byte() {&HFE, 0, 0, &H6A}, device.Received())
@@ -72,9 +66,7 @@ Public Class RuleTests
             device.Send(Text.Encoding.ASCII.GetBytes("N" & New String("X"c, 500) & vbLf))
             Assert.True(WaitFor(Function() form.Text_Rx.Text = "N" & New String("X"c, 9)))
         End Using
-        Using form As TermMain = Start()
-            form.Check_ASCorHEX.Checked = True
-            form.But_OnOff.PerformClick()
+        Using form As TermMain = Connect(HexMode)
             form.Text_MAX.Text = "10"
             form.Text_Rx.Text = New String("X"c, 499)
             device.Send(&HFE)
