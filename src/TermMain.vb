@@ -152,13 +152,16 @@ Public Class TermMain
         On Error Resume Next
         ' Returns without reading, so bytes that arrive while the button shows 切断中 stay queued in
         ' the port buffer.
-        If SerialPort1.IsOpen = False Or Me.But_OnOff.Text = "切断中" Then
-            Me.But_OnOff.BackColor = Color.Crimson
-            Me.But_OnOff.Text = "切断中"
+        ' This runs on the port's thread, so the form's controls are read and set through Invoke.
+        If SerialPort1.IsOpen = False Or Me.Invoke(Function() Me.But_OnOff.Text) = "切断中" Then
+            Me.Invoke(Sub()
+                          Me.But_OnOff.BackColor = Color.Crimson
+                          Me.But_OnOff.Text = "切断中"
+                      End Sub)
             Exit Sub
         End If
         'ASCII設定なら
-        If Me.Check_ASCorHEX.Checked = False Then
+        If Me.Invoke(Function() Me.Check_ASCorHEX.Checked) = False Then
             ' ReadLine returns only once the port's NewLine arrives (line feed unless set
             ' otherwise), so ASCII mode expects line-terminated replies.
             PortInData = SerialPort1.ReadLine
@@ -173,7 +176,7 @@ Public Class TermMain
             ' and the loop below does nothing.
             Dim arTotalReadBytes(SerialPort1.BytesToRead - 1) As Byte
             Dim num As Integer
-            SerialPort1.Read(arTotalReadBytes, 0, SerialPort1.BytesToRead)
+            SerialPort1.Read(arTotalReadBytes, 0, arTotalReadBytes.Length)
             For num = 0 To arTotalReadBytes.Length - 1
                 ' Each byte goes to the UI thread on its own call, as an Integer from 0 to 255.
                 Me.Invoke(Deg, New Object() {CInt(arTotalReadBytes(num))})
