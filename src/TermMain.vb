@@ -245,9 +245,10 @@ Public Class TermMain
         Dim PortDt2 As String = ""
         Dim S As String = ""
 
-        If SerialPort1.IsOpen = False Then
+        If SerialPort1.IsOpen Then
             SerialPort1.Close()
             Me.But_OnOff.Text = "切断中"
+            Me.But_OnOff.BackColor = Color.Crimson
         End If
 
         '指定したパス・ファイル名でファイル作成
@@ -280,6 +281,12 @@ Public Class TermMain
         'ファイルを閉じる
         sw.Close()
 
+        ' On Error Resume Next carries on past a file that can't be written, so the error is checked
+        ' here.
+        If Err.Number <> 0 Then
+            MessageBox.Show("環境設定の内容を「PrinoVel.DAT」に登録出来ませんでした。")
+            Exit Sub
+        End If
         MessageBox.Show("環境設定の内容を「PrinoVel.DAT」として登録しました。")
     End Sub
 
