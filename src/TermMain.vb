@@ -405,7 +405,7 @@ Public Class TermMain
         Me.But_OnOff.ForeColor = Color.Black
         Activate()
     End Sub
-    Private Sub Blue_MouseLeave(sender As Object, e As System.EventArgs) Handles But_OnOff.MouseLeave
+    Private Sub But_OnOff_MouseLeave(sender As Object, e As System.EventArgs) Handles But_OnOff.MouseLeave
         If Me.But_OnOff.Text = "接続中" Then
             Me.But_OnOff.BackColor = Color.Blue
         Else
