@@ -31,7 +31,6 @@ Public Class TermMain
     Private Sub TermMain_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Dim PP As String = Application.StartupPath
         Dim FF As String = "PrinoVel.DAT"
-        Dim S As String = ""
 
         Ful_name = PP & "\" & FF
 
@@ -324,19 +323,15 @@ Public Class TermMain
     Friend Sub sendHexData(ByVal sData As String)
         On Error Resume Next
 
-        Dim strHex As String = sData
         Dim arrayHex() As String
         ' Each comma-separated entry is read as base 16: "FE,FE,6A" sends 254, 254, 106. An entry
         ' that fails to parse or exceeds FF leaves its byte at 0, and the rest is still sent.
-        arrayHex = strHex.Split(","c)
-
-        Dim retStr As String = ""
+        arrayHex = sData.Split(","c)
 
         'バイト列に格納
         Dim bytes(arrayHex.Length - 1) As Byte
         For i As Integer = 0 To arrayHex.Length - 1
             bytes(i) = Convert.ToInt32(arrayHex(i), 16)
-            retStr &= bytes(i)
         Next
 
         SerialPort1.Write(bytes, 0, bytes.Length)
