@@ -47,7 +47,7 @@ Partial Class TermMain
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.Label4 = New System.Windows.Forms.Label()
         Me.Label5 = New System.Windows.Forms.Label()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.But_Help = New System.Windows.Forms.Button()
         Me.But_End = New System.Windows.Forms.Button()
         Me.Label6 = New System.Windows.Forms.Label()
         Me.Text_MAX = New System.Windows.Forms.TextBox()
@@ -318,15 +318,15 @@ Partial Class TermMain
         Me.Label5.Text = "接続⇔切断" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "　　切替"
         Me.ToolTip1.SetToolTip(Me.Label5, "「ＡＳＣＩＩ⇔ＨＥＸ」のモードを設定・確認後に接続してください。")
         '
-        'Button1
+        'But_Help
         '
-        Me.Button1.Location = New System.Drawing.Point(211, 256)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(44, 19)
-        Me.Button1.TabIndex = 9
-        Me.Button1.Text = "HELP"
-        Me.ToolTip1.SetToolTip(Me.Button1, "入力例、注意事項等が記入されています。")
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.But_Help.Location = New System.Drawing.Point(211, 256)
+        Me.But_Help.Name = "But_Help"
+        Me.But_Help.Size = New System.Drawing.Size(44, 19)
+        Me.But_Help.TabIndex = 9
+        Me.But_Help.Text = "HELP"
+        Me.ToolTip1.SetToolTip(Me.But_Help, "入力例、注意事項等が記入されています。")
+        Me.But_Help.UseVisualStyleBackColor = True
         '
         'But_End
         '
@@ -371,7 +371,7 @@ Partial Class TermMain
         Me.ControlBox = False
         Me.Controls.Add(Me.But_End)
         Me.Controls.Add(Me.Label5)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.But_Help)
         Me.Controls.Add(Me.Combo_Tbuf)
         Me.Controls.Add(Me.But_Rcls)
         Me.Controls.Add(Me.But_Tcls)
@@ -419,7 +419,7 @@ Partial Class TermMain
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents Check_ASCorHEX As System.Windows.Forms.CheckBox
     Friend WithEvents Check_Newline As System.Windows.Forms.CheckBox
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents But_Help As System.Windows.Forms.Button
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents But_End As System.Windows.Forms.Button
     Friend WithEvents Text_MAX As System.Windows.Forms.TextBox

@@ -156,7 +156,7 @@ Public Class JobTests
     <Fact>
     Sub HelpShowsInputExamples()
         Using form As TermMain = Start()
-            Dim help As String = Answer(AddressOf form.Button1.PerformClick)
+            Dim help As String = Answer(AddressOf form.But_Help.PerformClick)
             Assert.Contains("FE,FE,6A,E0,0F,01,FD", help)
             Assert.Contains("M095", help)
         End Using
