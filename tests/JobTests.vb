@@ -1,4 +1,4 @@
-''' <summary>One test a job of ../shared/JOBS.md, through TermMain as the program joins it.</summary>
+''' <summary>One test for each thing the program does, through TermMain as the program joins it.</summary>
 Public Class JobTests
     Private ReadOnly device As Device
 

@@ -1,4 +1,4 @@
-''' <summary>The rules, branches and error paths that the jobs rest on.</summary>
+''' <summary>The rules, branches and error paths that JobTests rest on.</summary>
 Public Class RuleTests
     Private ReadOnly device As Device
 
