@@ -486,7 +486,7 @@ Public Class TermMain
         Me.But_End.BackColor = Color.Gold
     End Sub
 
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles But_Help.Click
+    Private Sub But_Help_Click(sender As System.Object, e As System.EventArgs) Handles But_Help.Click
         MessageBox.Show("＜ モード別の入力例：等 ＞" & vbCrLf &
                         "★　HEXデータ入力例" & vbCrLf &
                         "(,)ｺﾛﾝで区切ります。" & vbCrLf &
